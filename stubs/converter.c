@@ -173,9 +173,9 @@ static void serve(char *request)
         }
     } else if (!strncmp(name, "memwr", 5) || !strncmp(name, "memrd", 5)) {
         width = name[5] == '8' ? 1 : name[5] == '1' ? 2 : name[5] == '3' ? 4 : 0;
-        if (outside_memory(a, width ? (size_t)width : name[2] == 'w' ? n : b))
+        if (outside_memory(a, width ? (size_t)width : name[3] == 'w' ? n : b))
             send_line("%lu %d", seq, LANIIC_ADDRESS_ERROR);
-        else if (name[2] == 'w') {
+        else if (name[3] == 'w') {
             /* memwrNNbit ADDR VALUE, little-endian; memwrblock ADDR HEX */
             for (i = 0; i < width; i++)
                 memory[a + i] = b >> 8 * i;
