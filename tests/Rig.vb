@@ -89,17 +89,24 @@ Public NotInheritable Class Rig
         Return True
     End Function
 
-    ''' <summary>Waits for a line of the converter's output that holds text, and returns it.</summary>
+    ''' <summary>
+    ''' Waits for a line of the converter's output that holds text, and takes the lines up to it: the
+    ''' next wait reads on from there. Returns the lines taken.
+    ''' </summary>
     Public Function WaitForOutput(ByVal text As String) As String
-        Dim found As String = Nothing
+        Dim taken As String = Nothing
         WaitUntil(Function()
                       SyncLock Output
-                          found = Output.Find(Function(l) l IsNot Nothing AndAlso l.Contains(text))
+                          Dim found = Output.FindIndex(Function(l) l IsNot Nothing AndAlso l.Contains(text))
+                          If found >= 0 Then
+                              taken = String.Join(vbLf, Output.GetRange(0, found + 1))
+                              Output.RemoveRange(0, found + 1)
+                          End If
                       End SyncLock
-                      Return found IsNot Nothing
+                      Return taken IsNot Nothing
                   End Function)
-        Assert.True(found IsNot Nothing, "converter printed no line with: " & text)
-        Return found
+        Assert.True(taken IsNot Nothing, "converter printed no line with: " & text)
+        Return taken
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
