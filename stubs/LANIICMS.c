@@ -77,24 +77,6 @@ unsigned initnetiic(irq_callback irq, slave_callback slave, const char *id)
     return 0xC000 | (hash & 0x3FFF); /* a registered window message's range */
 }
 
-static size_t unhex(const char *s, unsigned char *out, size_t max)
-{
-    size_t n = 0;
-    unsigned b;
-    while (n < max && sscanf(s + 2 * n, "%2x", &b) == 1 && s[2 * n + 1] > ' ')
-        out[n++] = b;
-    return n;
-}
-
-static const char *hex(const unsigned char *p, size_t n)
-{
-    static char out[LANIIC_LINE];
-    for (size_t i = 0; i < n && 2 * i + 2 < sizeof out; i++)
-        sprintf(out + 2 * i, "%02X", p[i]);
-    out[2 * n < sizeof out ? 2 * n : 0] = 0;
-    return n ? out : "-";
-}
-
 static void event(const char *what)
 {
     if (!strncmp(what, "IRQ", 3) && irq_cb)

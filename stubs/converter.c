@@ -62,24 +62,6 @@ static void send_line(const char *format, ...)
         send(client, out, n, MSG_NOSIGNAL);
 }
 
-static size_t unhex(const char *s, unsigned char *to, size_t max)
-{
-    size_t n = 0;
-    unsigned b;
-    while (n < max && sscanf(s + 2 * n, "%2x", &b) == 1 && s[2 * n + 1] > ' ')
-        to[n++] = b;
-    return n;
-}
-
-static char *hex(const unsigned char *p, size_t n)
-{
-    static char text[LANIIC_LINE];
-    for (size_t i = 0; i < n; i++)
-        sprintf(text + 2 * i, "%02X", p[i]);
-    text[2 * n] = 0;
-    return n ? text : "-";
-}
-
 static int find_slave(unsigned addr)
 {
     for (int i = 0; i < slave_count; i++)

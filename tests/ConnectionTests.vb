@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>Issue 2: the start, Local settings' Set, Connect and Disconnect, Clear Memo and Exit.</summary>
 Public Class ConnectionTests
 

@@ -1,9 +1,3 @@
-Imports System.Diagnostics
-Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Threading
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
@@ -18,12 +12,12 @@ Public NotInheritable Class Rig
     Private ReadOnly Converter As Process
     Private ReadOnly Output As New List(Of String)
 
-    Public Sub New(Optional ByVal connect As Boolean = True, Optional ByVal slaves As String = "")
+    Public Sub New(Optional ByVal connect As Boolean = True)
         Dim directory = AppDomain.CurrentDomain.BaseDirectory
         Do Until File.Exists(Path.Combine(directory, "stubs", "converter"))
             directory = Path.GetDirectoryName(directory.TrimEnd("/"c))
         Loop
-        Dim start As New ProcessStartInfo(Path.Combine(directory, "stubs", "converter"), Port & " " & slaves)
+        Dim start As New ProcessStartInfo(Path.Combine(directory, "stubs", "converter"), Port.ToString)
         start.UseShellExecute = False
         start.RedirectStandardInput = True
         start.RedirectStandardOutput = True
@@ -58,6 +52,8 @@ Public NotInheritable Class Rig
         Form.edHost.Text = "127.0.0.1"
         Form.edPort.Text = tcpPort.ToString
         Click(Form.btSetServerValues)
+        ' no test may reach the program's default host, a private address
+        Assert.Equal("127.0.0.1", GetType(fmMain).GetField("sServer", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Form))
     End Sub
 
     ''' <summary>Selects the tabs that hold the button, as a user would, and clicks it.</summary>
@@ -84,7 +80,7 @@ Public NotInheritable Class Rig
         Do Until condition()
             If DateTime.Now > deadline Then Return False
             Application.DoEvents()
-            Thread.Sleep(10)
+            Threading.Thread.Sleep(10)
         Loop
         Return True
     End Function
