@@ -129,30 +129,28 @@ static void serve(char *request)
         for (i = 0; i < slave_count; i++)
             bytes[i] = slaves[i].addr;
         send_line("%lu 0 %s", seq, hex(bytes, slave_count));
-    } else if (!strncmp(name, "writei2c", 8) || !strcmp(name, "readi2c")) {
-        if (!strcmp(name, "writei2cslavebuf")) {
-            /* writei2cslavebuf EVENT HEX: what an outside master will read */
-            memcpy(slave_buf, bytes, n < sizeof slave_buf ? n : sizeof slave_buf);
-            if (a == 1)
-                printf("interrupt output raised\n");
-            send_line("%lu 0", seq);
-        } else if (s < 0) {
-            send_line("%lu %d", seq, LANIIC_NO_ACK);
-        } else if (name[0] == 'w') {
-            /* writei2c ADDR HEX: the first byte sets the register pointer */
-            if (n)
-                slaves[s].pointer = bytes[0];
-            for (i = 1; i < (int)n; i++)
-                slaves[s].regs[slaves[s].pointer++ & 0xFF] = bytes[i];
-            slaves[s].pointer &= 0xFF;
-            send_line("%lu 0 0", seq);
-        } else {
-            /* readi2c ADDR COUNT */
-            for (i = 0; i < (int)b && i < (int)sizeof bytes; i++)
-                bytes[i] = slaves[s].regs[slaves[s].pointer++ & 0xFF];
-            slaves[s].pointer &= 0xFF;
-            send_line("%lu 0 0 %s", seq, hex(bytes, i));
-        }
+    } else if (!strcmp(name, "writei2cslavebuf")) {
+        /* writei2cslavebuf EVENT HEX: what an outside master will read */
+        memcpy(slave_buf, bytes, n < sizeof slave_buf ? n : sizeof slave_buf);
+        if (a == 1)
+            printf("interrupt output raised\n");
+        send_line("%lu 0", seq);
+    } else if ((!strcmp(name, "writei2c") || !strcmp(name, "readi2c")) && s < 0) {
+        send_line("%lu %d", seq, LANIIC_NO_ACK);
+    } else if (!strcmp(name, "writei2c")) {
+        /* writei2c ADDR HEX: the first byte sets the register pointer */
+        if (n)
+            slaves[s].pointer = bytes[0];
+        for (i = 1; i < (int)n; i++)
+            slaves[s].regs[slaves[s].pointer++ & 0xFF] = bytes[i];
+        slaves[s].pointer &= 0xFF;
+        send_line("%lu 0 0", seq);
+    } else if (!strcmp(name, "readi2c")) {
+        /* readi2c ADDR COUNT */
+        for (i = 0; i < (int)b && i < (int)sizeof bytes; i++)
+            bytes[i] = slaves[s].regs[slaves[s].pointer++ & 0xFF];
+        slaves[s].pointer &= 0xFF;
+        send_line("%lu 0 0 %s", seq, hex(bytes, i));
     } else if (!strncmp(name, "memwr", 5) || !strncmp(name, "memrd", 5)) {
         width = name[5] == '8' ? 1 : name[5] == '1' ? 2 : name[5] == '3' ? 4 : 0;
         if (outside_memory(a, width ? (size_t)width : name[3] == 'w' ? n : b))
@@ -161,17 +159,18 @@ static void serve(char *request)
             /* memwrNNbit ADDR VALUE, little-endian; memwrblock ADDR HEX */
             for (i = 0; i < width; i++)
                 memory[a + i] = b >> 8 * i;
-            memcpy(memory + a, bytes, width ? 0 : n);
+            if (!width)
+                memcpy(memory + a, bytes, n);
             send_line("%lu 0", seq);
         } else if (width)
             send_line("%lu 0 %lu", seq, load(a, width));
         else
             send_line("%lu 0 %s", seq, hex(memory + a, b));
-    } else if (sscanf(request, "%*s %u %u %u %u %u %u", c, c + 1, c + 2, c + 3, c + 4, c + 5) >= 4 &&
-               (!strcmp(name, "setgar") || !strcmp(name, "setsubr") || !strcmp(name, "setip") ||
-                !strcmp(name, "setshar"))) {
-        unsigned char *field = name[3] == 'g' ? box.gar : name[3] == 's' && name[4] == 'u' ? box.subr
-                              : name[3] == 'i' ? box.ip : box.shar;
+    } else if (!strcmp(name, "setgar") || !strcmp(name, "setsubr") || !strcmp(name, "setip") ||
+               !strcmp(name, "setshar")) {
+        unsigned char *field = !strcmp(name, "setgar") ? box.gar : !strcmp(name, "setsubr") ? box.subr
+                              : !strcmp(name, "setip") ? box.ip : box.shar;
+        sscanf(request, "%*s %u %u %u %u %u %u", c, c + 1, c + 2, c + 3, c + 4, c + 5);
         for (i = 0; i < (field == box.shar ? 6 : 4); i++)
             field[i] = c[i];
         send_line("%lu 0", seq);
