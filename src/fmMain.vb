@@ -393,7 +393,7 @@ Public Class fmMain
         Dim wWriteBytes(0 To 1024) As Byte
         Dim wBytesSend As UInteger
         Dim wwrcount As UInteger
-        Dim wIndex As UInteger
+        Dim wIndex As Long
         Dim sEditStr As String
         Dim wstatus As UInteger
 
@@ -576,7 +576,7 @@ Public Class fmMain
         Dim sEditStr, sIntOUT As String
         Dim ucIntOut As Byte
         Dim wBytesSend As UInteger
-        Dim wIndex As UInteger
+        Dim wIndex As Long
 
         ' ucIntOut is 1 when IntOut is checked and is passed as the event argument of
         ' writei2cslavebuf.

@@ -42,6 +42,11 @@ Public Class I2CMasterTests
             rig.Click(f.BtnWrite)
             Assert.Equal("WRITE I2C: NO ACKNOWLEDGE", f.slb1.Text)
             Assert.Equal("2 BYTE(s) WRITTEN" & vbCrLf, f.RTBox.Text)
+            f.EditSlvAddr.Text = "40"
+            f.EditWrite.Text = ""
+            rig.Click(f.BtnWrite)
+            Assert.Equal("WRITE I2C: OK", f.slb1.Text)
+            Assert.EndsWith("0 BYTE(s) WRITTEN" & vbCrLf, f.RTBox.Text)
         End Using
     End Sub
 

@@ -78,6 +78,11 @@ Public Class I2CSlaveTests
             rig.Click(f.BtnWriteSlvBuf)
             Assert.Equal("1 BYTE(s) WRITTEN TO SLAVE_BUF" & vbCrLf & "WITH EVENT" & vbCrLf, f.RTBox.Text)
             rig.WaitForOutput("interrupt output raised")
+            f.EditSlvBuf.Text = ""
+            rig.Click(f.BtnWriteSlvBuf)
+            Assert.EndsWith("0 BYTE(s) WRITTEN TO SLAVE_BUF" & vbCrLf & "WITH EVENT" & vbCrLf, f.RTBox.Text)
+            rig.Outside("read 1")
+            rig.WaitForOutput("slave buffer: AB")
         End Using
     End Sub
 
