@@ -105,8 +105,6 @@ Public Class fmMain
     ''' as "[0xNN] ".
     ''' </summary>
     Public Sub SlaveCallBack(ByVal pi2cdata As UInt32, ByVal wSize As UInt16)
-        Dim ulptr As UInt32
-        Dim uleax As UInt32
         Dim wIndex As UInt16
         Dim sBufStr As String
 
@@ -251,7 +249,6 @@ Public Class fmMain
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim dwret As UInteger
         Dim wAddr As UInteger
-        Dim wSize As UInteger
         Dim wIndex As Long
         Dim wBytes(0 To 1024) As Byte
         Dim wBytesSend As UInteger
@@ -392,7 +389,6 @@ Public Class fmMain
         Dim ucSlvAddr As UInteger
         Dim wWriteBytes(0 To 1024) As Byte
         Dim wBytesSend As UInteger
-        Dim wwrcount As UInteger
         Dim wIndex As Long
         Dim sEditStr As String
         Dim wstatus As UInteger
@@ -520,7 +516,6 @@ Public Class fmMain
     Private Sub BtnSetIRQ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSetIRQ.Click
         Dim dwret As UInteger
         Dim ucIrqMode As Byte
-        Dim ucRetIrqMode As Byte
         ' IRQ modes are 0 disabled, 1 falling edge, 2 rising edge.
         If RBirq0.Checked Then
             ucIrqMode = &H0
@@ -640,7 +635,7 @@ Public Class fmMain
 
     End Sub
     Public Function GetIPBytes(ByVal sIP As String, ByVal iPosi As Byte) As Byte
-        Dim wSize, wPos As Byte
+        Dim wPos As Byte
         Dim sIPim As String
 
         sIPim = ""
