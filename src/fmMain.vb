@@ -151,7 +151,7 @@ Public Class fmMain
         End If
     End Sub
 
-    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSetServerValues.Click
+    Private Sub btSetServerValues_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSetServerValues.Click
         Dim dwret As UInteger
         dwret = connected()
         ' Host and port can only change while no connection exists; a non-numeric port text throws
