@@ -57,7 +57,7 @@ Public Class fmMain
     ''' </summary>
     Private pIRQCallBack As New DIRQCallBack(AddressOf IRQCallBack)
     Private pSlaveCallBack As New DSlaveCallBack(AddressOf SlaveCallBack)
-    Private Const RET_OK As UInteger = (0)
+    Private Const RET_OK As UInteger = 0
     Private Const szIDString = "NETIICMS_VBDemo_MsgID"
     Private wPrivateMsg As UInteger
 
@@ -129,9 +129,9 @@ Public Class fmMain
         ' connected() returns 0 when a connection exists, so a connect is only tried when it is
         ' non-zero.
         dwret = connected()
-        If dwret <> 0 Then
+        If dwret <> RET_OK Then
             dwret = connect(sServer, iTCPPort, 1000)
-            If dwret = 0 Then
+            If dwret = RET_OK Then
                 slb1.Text = "CONNECTED"
             Else
                 slb1.Text = "UNABLE TO CONNECT"
@@ -143,9 +143,9 @@ Public Class fmMain
         Dim dwret As UInteger
         dwret = connected()
         ' Disconnect only runs when connected() reports 0, the connected state.
-        If dwret = 0 Then
+        If dwret = RET_OK Then
             dwret = disconnect()
-            If dwret = 0 Then
+            If dwret = RET_OK Then
                 slb1.Text = "DISCONNECTED"
             End If
         End If
@@ -156,7 +156,7 @@ Public Class fmMain
         dwret = connected()
         ' Host and port can only change while no connection exists; a non-numeric port text throws
         ' on the assignment.
-        If dwret <> 0 Then
+        If dwret <> RET_OK Then
             sServer = edHost.Text
             iTCPPort = edPort.Text
         Else
@@ -188,7 +188,7 @@ Public Class fmMain
         ' 8-11 gateway, 12-15 subnet, 16-19 IP, 20-21 TCP port and 22-23 UDP port; 6, 7 and 24 are
         ' not shown.
         dwret = getnetconfig(NetConfig(0), 1000)
-        If dwret = 0 Then
+        If dwret = RET_OK Then
             sRes = Hex(NetConfig(0)) & "-" & Hex(NetConfig(1)) & "-" & Hex(NetConfig(2)) & "-" & Hex(NetConfig(3)) & "-" & Hex(NetConfig(4)) & "-" & Hex(NetConfig(5))
             lbShar.Text = sRes
             sRes = NetConfig(11).ToString & "." & NetConfig(10).ToString & "." & NetConfig(9).ToString & "." & NetConfig(8).ToString
@@ -276,7 +276,7 @@ Public Class fmMain
 
         wAddr = "&H" & edrdaddr.Text
         dwret = memrd8bit(wAddr, ucVal, 1000)
-        If dwret = 0 Then
+        If dwret = RET_OK Then
             RTBox.AppendText("READ BYTE: 0x" + Hex(ucVal) + ControlChars.CrLf)
         End If
         slb1.Text = "MEM RD BYTE: " & geterrorstring(dwret)
@@ -289,7 +289,7 @@ Public Class fmMain
 
         wAddr = "&H" & edrdaddr.Text
         dwret = memrd16bit(wAddr, wVal, 1000)
-        If dwret = 0 Then
+        If dwret = RET_OK Then
             RTBox.AppendText("READ WORD: 0x" + Hex(wVal) + ControlChars.CrLf)
         End If
         slb1.Text = "MEM RD WORD: " & geterrorstring(dwret)
@@ -302,7 +302,7 @@ Public Class fmMain
 
         wAddr = "&H" & edrdaddr.Text
         dwret = memrd32bit(wAddr, dwVal, 1000)
-        If dwret = 0 Then
+        If dwret = RET_OK Then
             RTBox.AppendText("READ DWORD: 0x" + Hex(dwVal) + ControlChars.CrLf)
         End If
         slb1.Text = "MEM RD DWORD: " & geterrorstring(dwret)
@@ -320,7 +320,7 @@ Public Class fmMain
         ' wSize goes in as the requested length from nud1 and is read back as the count to print,
         ' so the printed count follows what the DLL returns.
         dwret = memrdblock(wAddr, wBytes(0), wSize, 1000)
-        If dwret = 0 Then
+        If dwret = RET_OK Then
             RTBox.AppendText(wSize.ToString & " Byte(s) read: ")
             If wSize > 0 Then
                 sBufStr = ""
@@ -358,7 +358,7 @@ Public Class fmMain
         ' Mode and address are passed by reference, and the UI below is refreshed from the values
         ' held after the call.
         dwret = setmode(ucMode, ucSlvAddr, 1000)
-        If dwret = 0 Then
+        If dwret = RET_OK Then
             If ucSlvAddr And &H1S Then
                 ' The address is shown with bit 0 masked off (&HFE), and the flag as "+ GC".
                 lbi2cslvadr.Text = "0x" + Hex(ucSlvAddr And &HFES) + " + GC"
@@ -403,7 +403,7 @@ Public Class fmMain
             sEditStr = sEditStr.Remove(0, 2)
         Next
         dwret = writei2c(ucSlvAddr, wWriteBytes(0), wBytesSend, wstatus, 1000)
-        If dwret = 0 Then
+        If dwret = RET_OK Then
             RTBox.AppendText(wBytesSend.ToString & " BYTE(s) WRITTEN" + ControlChars.CrLf)
         End If
         slb1.Text = "WRITE I2C: " & geterrorstring(dwret)
@@ -425,7 +425,7 @@ Public Class fmMain
         ' wBytesRead goes in as the count from EditRCnt and is read back as the count of bytes to
         ' print.
         dwret = readi2c(ucSlvAddr, wReadBytes(0), wBytesRead, wstatus, 1000)
-        If dwret = 0 Then
+        If dwret = RET_OK Then
             RTBox.AppendText(wBytesRead.ToString + "BYTE(s) READ: ")
             If wBytesRead > 0 Then
                 sBufStr = ""
@@ -445,7 +445,7 @@ Public Class fmMain
         Dim ucConnected As Byte
         uciSlvAddr = "&H" & EditSlvAddr.Text
         dwret = chkslvaddr(uciSlvAddr, ucConnected, 1000)
-        If dwret = 0 Then
+        If dwret = RET_OK Then
             ' Only a result of 1 shows OK; any other value shows BAD.
             If ucConnected = 1 Then
                 LbChkSlv.Text = "OK"
@@ -467,7 +467,7 @@ Public Class fmMain
         ' The scan uses a 5000 ms timeout while all other calls use 1000 ms. wSizeCnt returns how
         ' many found addresses were written into wBytes, which holds up to 129.
         dwret = scani2c(wBytes(0), wSizeCnt, 5000)
-        If dwret = 0 Then
+        If dwret = RET_OK Then
             If wSizeCnt > 0 Then
                 RTBox.AppendText(wSizeCnt.ToString + " DEVICES(s) FOUND: ")
                 sBufStr = ""
@@ -489,7 +489,7 @@ Public Class fmMain
         ' EditSCL is in kHz and the DLL takes Hz: "100" sends 100000.
         dwSCLSetVal = Convert.ToInt32(EditSCL.Text) * 1000
         dwret = setscl(dwSCLSetVal, 1000)
-        If dwret = 0 Then
+        If dwret = RET_OK Then
             Lbfreq.Text = System.Math.Round(dwSCLSetVal / 1000).ToString & " kHz"
         Else
             Lbfreq.Text = "--- Hz"
@@ -502,7 +502,7 @@ Public Class fmMain
         Dim dwSCLGetVal As UInteger
 
         dwret = getscl(dwSCLGetVal, 1000)
-        If dwret = 0 Then
+        If dwret = RET_OK Then
             ' The frequency comes back in Hz and is shown rounded to whole kHz, e.g. 99600 shows
             ' "100 kHz".
             Lbfreq.Text = System.Math.Round(dwSCLGetVal / 1000).ToString & " kHz"
@@ -527,7 +527,7 @@ Public Class fmMain
         ' resetirq takes the mode by reference; the radio buttons are set from the value held
         ' after the call, and any value other than 0, 1 or 2 shows Disabled.
         dwret = resetirq(ucIrqMode, 1000)
-        If dwret = 0 Then
+        If dwret = RET_OK Then
             Select Case ucIrqMode
                 Case &H0
                     RBirq0.Checked = True
@@ -550,7 +550,7 @@ Public Class fmMain
         ' groups in step.
         uciSlvAddr = uciSlvAddr Or Convert.ToByte(CBSetAddrGC.Checked)
         dwret = seti2cslvaddr(uciSlvAddr, 1000)
-        If dwret = 0 Then
+        If dwret = RET_OK Then
             If uciSlvAddr And &H1 Then
                 lbi2cslvadr.Text = "0x" + Hex(uciSlvAddr And &HFE) + " + GC"
             Else
@@ -591,7 +591,7 @@ Public Class fmMain
             sEditStr = sEditStr.Remove(0, 2)
         Next
         dwret = writei2cslavebuf(wSlaveBytes(0), wBytesSend, ucIntOut, 1000)
-        If dwret = 0 Then
+        If dwret = RET_OK Then
             RTBox.AppendText(wBytesSend.ToString & " BYTE(s) WRITTEN TO SLAVE_BUF" + ControlChars.CrLf)
             RTBox.AppendText(sIntOUT + ControlChars.CrLf)
         End If
