@@ -170,7 +170,7 @@ Public Class fmMain
         ' initnetiic gives a non-zero value on success, which is kept in wPrivateMsg.
         wPrivateMsg = initnetiic(pIRQCallBack, pSlaveCallBack, szIDString)
 
-        If wPrivateMsg > &H0S Then
+        If wPrivateMsg > 0 Then
             slb1.Text = "INITNETIIC OK"
         Else
             slb1.Text = "INITNETIIC FAILED"
@@ -359,18 +359,18 @@ Public Class fmMain
         ' held after the call.
         dwret = setmode(ucMode, ucSlvAddr, 1000)
         If dwret = RET_OK Then
-            If ucSlvAddr And &H1S Then
+            If ucSlvAddr And &H1 Then
                 ' The address is shown with bit 0 masked off (&HFE), and the flag as "+ GC".
-                lbi2cslvadr.Text = "0x" + Hex(ucSlvAddr And &HFES) + " + GC"
+                lbi2cslvadr.Text = "0x" + Hex(ucSlvAddr And &HFE) + " + GC"
             Else
-                lbi2cslvadr.Text = "0x" + Hex(ucSlvAddr And &HFES)
+                lbi2cslvadr.Text = "0x" + Hex(ucSlvAddr And &HFE)
             End If
-            EditI2CSlvAdr.Text = Hex(ucSlvAddr And &HFES)
-            EditConSlvAddr.Text = Hex(ucSlvAddr And &HFES)
+            EditI2CSlvAdr.Text = Hex(ucSlvAddr And &HFE)
+            EditConSlvAddr.Text = Hex(ucSlvAddr And &HFE)
             ' Both GC checkboxes and both address boxes are synchronized, so the Set mode group
             ' and the I2C Slave tab agree.
-            CBGCSetMode.Checked = ucSlvAddr And &H1S
-            CBSetAddrGC.Checked = ucSlvAddr And &H1S
+            CBGCSetMode.Checked = ucSlvAddr And &H1
+            CBSetAddrGC.Checked = ucSlvAddr And &H1
             RBMaster.Checked = ucMode = 1
             RBSlave.Checked = ucMode = 2
             RBProg.Checked = ucMode = 3
@@ -558,8 +558,8 @@ Public Class fmMain
             End If
             EditI2CSlvAdr.Text = Hex(uciSlvAddr And &HFE)
             EditConSlvAddr.Text = Hex(uciSlvAddr And &HFE)
-            CBGCSetMode.Checked = uciSlvAddr And &H1S
-            CBSetAddrGC.Checked = uciSlvAddr And &H1S
+            CBGCSetMode.Checked = uciSlvAddr And &H1
+            CBSetAddrGC.Checked = uciSlvAddr And &H1
         End If
 
         slb1.Text = "SET SLAVE ADDR: " & geterrorstring(dwret)
