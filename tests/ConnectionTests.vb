@@ -1,4 +1,4 @@
-''' <summary>Issue 2: the start, Local settings' Set, Connect and Disconnect, Clear Memo and Exit.</summary>
+''' <summary>The start, Local settings' Set, Connect and Disconnect, Clear Memo and Exit.</summary>
 Public Class ConnectionTests
 
     <Fact>

@@ -1,4 +1,4 @@
-''' <summary>Issue 4: the MODE box's Set mode and the I2C Master tab against the converter's bus.</summary>
+''' <summary>The MODE box's Set mode and the I2C Master tab against the converter's bus.</summary>
 Public Class I2CMasterTests
 
     <Fact>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 4: interrupts, the I2C Slave tab and the slave data that an outside master writes, fed
+''' Interrupts, the I2C Slave tab and the slave data that an outside master writes, fed
 ''' on the converter's standard input.
 ''' </summary>
 Public Class I2CSlaveTests

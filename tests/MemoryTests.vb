@@ -1,4 +1,4 @@
-''' <summary>Issue 3: the Memory tab's writes and reads against the converter's 64 KiB.</summary>
+''' <summary>The Memory tab's writes and reads against the converter's 64 KiB.</summary>
 Public Class MemoryTests
 
     <Fact>

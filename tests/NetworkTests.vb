@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 3: the LAN tab's Read settings, the PROG tab and the MODE box's Save and Reset Settings.
+''' The LAN tab's Read settings, the PROG tab and the MODE box's Save and Reset Settings.
 ''' </summary>
 Public Class NetworkTests
 
